@@ -1,0 +1,81 @@
+Option Explicit On
+
+Module Crypto
+
+    Public Class Simple3Des
+
+        Private TripleDes As New Security.Cryptography.TripleDESCryptoServiceProvider
+        Private Function TruncateHash(
+        ByVal key As String,
+        ByVal length As Integer) As Byte()
+
+            Dim sha1 As New Security.Cryptography.SHA1CryptoServiceProvider
+
+            ' Hash the key
+            Dim keyBytes() As Byte =
+            System.Text.Encoding.Unicode.GetBytes(key)
+            Dim hash() As Byte = sha1.ComputeHash(keyBytes)
+
+            ' Truncate or pad the hash
+
+            ReDim Preserve hash(length - 1)
+            Return hash
+        End Function
+        Sub New(ByVal key As String)
+            ' Initilize the crypto provider.
+            TripleDes.Key = TruncateHash(key,
+            TripleDes.KeySize \ 8)
+            TripleDes.IV = TruncateHash("", TripleDes.BlockSize \ 8)
+        End Sub
+
+        Public Function cripta(ByVal plaintext As String) As String
+
+            ' Convert the plaintext string to a byte array.
+            Dim plaintextBytes() As Byte =
+            System.Text.Encoding.Unicode.GetBytes(plaintext)
+
+            ' Create the stream.
+            Dim ms As New System.IO.MemoryStream
+            ' Create the encoder to write to the stream.
+            Dim encStream As New _
+            Security.Cryptography.CryptoStream(ms,
+            TripleDes.CreateEncryptor(),
+            Security.Cryptography.CryptoStreamMode.Write)
+
+            ' Use the crypto stream to write the byte array to the stream.
+            encStream.Write(plaintextBytes, 0, plaintextBytes.Length)
+            encStream.FlushFinalBlock()
+
+            ' Convert the encrypted stream to a printable string.
+            Return Convert.ToBase64String(ms.ToArray)
+        End Function
+        Public Function decripta(ByVal encryptedtext As String) As String
+
+            Try
+
+                ' Convert the encrypted text string to a byte array.
+                Dim encryptedBytes() As Byte = Convert.FromBase64String(encryptedtext)
+
+                ' Create the stream.
+                Dim ms As New System.IO.MemoryStream
+                ' Create the decoder to write to the stream.
+                Dim decStream As New Security.Cryptography.CryptoStream(ms, TripleDes.CreateDecryptor(), Security.Cryptography.CryptoStreamMode.Write)
+
+                ' Use the crypto stream to write the byte array to the stream.
+                decStream.Write(encryptedBytes, 0, encryptedBytes.Length)
+                decStream.FlushFinalBlock()
+
+                ' Convert the plaintext stream to a string.
+                Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
+
+            Catch
+                Return ""
+            End Try
+        End Function
+
+
+        Public NotInheritable Class ClasseVuota
+
+        End Class
+    End Class
+End Module
