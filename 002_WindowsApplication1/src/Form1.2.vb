@@ -5,7 +5,7 @@ Imports System.Threading
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private Sub TimerVolo4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerVolo4_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerVolo4.Tick
 
         'CONTROLLI DA ESEGUIRE IN VOLO 
         ControlloRealismoFS2020(i)
@@ -266,7 +266,7 @@ Partial Friend Class Form1
     End Sub
 
     'TIMER per gestione AUTOSAVE
-    Private Sub TimerAutosave_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerAutosave_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerAutosave.Tick
 
         If VoloInCorso = True And status_fs = 1 And menuAutosave.CheckState = CheckState.Checked Then
 
@@ -287,7 +287,7 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub TimerAss_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub TimerAss_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TimerAss.Tick
 
         'utenti VIP (2020 07 15)
         If Microsoft.VisualBasic.Left(txtMatr.Text, 3) = "ROM" Or Microsoft.VisualBasic.Left(txtMatr.Text, 3) = "MIL" Then
@@ -371,7 +371,7 @@ Partial Friend Class Form1
         get_ore_pilota()
     End Sub
 
-    Private Sub Button1_Click(sender As Object, e As EventArgs)
+    Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         START_LOG()
     End Sub
 

@@ -322,12 +322,12 @@ Partial Friend Class Form1
     End Sub
 #End Region
 
-    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button10_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button10.Click
         Form2.Enabled = True
         Form2.Visible = True
     End Sub
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         ' Closing is allowed at status 6, or at any status while on the ground.
         If StatusVolo <> 6 And i.isAlSuolo = False Then
             MessageBox.Show("Devi essere atterrato a destinazione per poter chiudere il volo", "NorteNor")
@@ -391,12 +391,12 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
         CreateObject("shell.application").open("http://www.simcommunity.example/medgest3/radar/FSAcars_pilots.asp")
 
     End Sub
 
-    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button9.Click
 
         Try
             interfaccia_medgest.fuel_planner_data()
@@ -408,7 +408,7 @@ Partial Friend Class Form1
         End Try
     End Sub
 
-    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button8.Click
         Dim getstr_tmp As String = KML_http()
         Try
             ' Anything of 30 characters or fewer is treated as no track. The link is also
@@ -427,7 +427,7 @@ Partial Friend Class Form1
         End Try
     End Sub
 
-    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button3.Click
         ' The fuel planner is not written for flights that depart and arrive at the same
         ' airport.
         If txtIcaoDep.Text <> txtIcaoArr.Text Then fuel_planner_write()
@@ -461,7 +461,7 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button7.Click
         If File.Exists("report.dat") = True Then
             If UBound(Report_splitta) > 9 Then
                 tmp = Report_salva_txt()
@@ -477,11 +477,11 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button6.Click
         CreateObject("shell.application").open("https://www.va-portal.example/medgest3/lirf/FSAcars_report.asp")
     End Sub
 
-    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button5.Click
         Dim act As MsgBoxResult
 
         act = MsgBox("Sei sicuro di voler annullare il volo? (MEDacas dovrà essere riavviato)", vbYesNo)
@@ -505,7 +505,7 @@ Partial Friend Class Form1
 
     End Sub
 
-    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Button11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button11.Click
         If pirep_esiste() Then
             pirep_invia()
         Else

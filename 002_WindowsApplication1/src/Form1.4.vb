@@ -8,8 +8,6 @@ Imports System.Threading
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
 
-    <DllImport("user32.dll")> Private Shared Function GetAsyncKeyState(ByVal vkey As Keys) As Short
-    End Function
 
     Public Sub controlli_transponder()
         ' Any exception is swallowed silently, so the check just skips that pass.
@@ -153,7 +151,7 @@ Partial Friend Class Form1
         End Try
     End Sub
 
-    Private Sub TimerCHK_Tick(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub TimerCHK_Tick(ByVal sender As System.Object, ByVal e As EventArgs) Handles TimerCHK.Tick
         Try
             ' Each tick moves the checklist one sub-phase forward.
             CHK_sottofase += 1
@@ -162,7 +160,7 @@ Partial Friend Class Form1
         End Try
     End Sub
 
-    Private Sub TimerCHKrepeat_Tick(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub TimerCHKrepeat_Tick(ByVal sender As System.Object, ByVal e As EventArgs) Handles TimerCHKrepeat.Tick
         Try
             playsound(repeat_sound)
         Catch ex As Exception
@@ -170,7 +168,7 @@ Partial Friend Class Form1
         End Try
     End Sub
 
-    Private Sub TimerCHKtasto_Tick(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub TimerCHKtasto_Tick(ByVal sender As System.Object, ByVal e As EventArgs) Handles TimerCHKtasto.Tick
         Try
             ' GetAsyncKeyState reads the key system-wide, even when this window has no focus. A
             ' nonzero result also covers "pressed since the last call", so holding NumPad0
@@ -182,10 +180,10 @@ Partial Friend Class Form1
             log_errori_fs("ERRORE in TIMER CHKLIST TASTO", ex.ToString)
         End Try
     End Sub
-    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As EventArgs)
+    Private Sub Button12_Click(ByVal sender As System.Object, ByVal e As EventArgs) Handles Button12.Click
         Form3.Visible = True
     End Sub
-	Private Sub MenuVociHostess_Click(sender As Object, e As EventArgs)
+	Private Sub MenuVociHostess_Click(sender As Object, e As EventArgs) Handles MenuVociHostess.Click
 		' Unchecking the other menu keeps the two voice languages exclusive, so only one language
 		' branch can match. Stopping the audio cuts off any announcement still playing in the old
 		' language.
@@ -193,39 +191,39 @@ Partial Friend Class Form1
 
 		My.Computer.Audio.Stop()
 	End Sub
-	Private Sub MenuVociHostessENG_Click(sender As Object, e As EventArgs)
+	Private Sub MenuVociHostessENG_Click(sender As Object, e As EventArgs) Handles MenuVociHostessENG.Click
 		MenuVociHostess.Checked  = False
 		My.Computer.Audio.Stop()
 	End Sub
-	Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+	Private Sub ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem1.Click
 		CreateObject("shell.application").open("https://www.virtualairline.example/gest3/acars/tutorial/tutorial_msfs_01.html")
 	End Sub
-	Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs)
+	Private Sub ToolStripMenuItem2_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem2.Click
 		CreateObject("shell.application").open("https://www.virtualairline.example/gest3/acars/tutorial/tutorial_msfs_vfr_01.html")
 	End Sub
-	Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+	Private Sub LinkLabel2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel2.LinkClicked
 		 CreateObject("shell.application").open("https://www.virtualairline.example/gest3/acars/acars_track_list.asp?matr=" & txtMatr.Text)
 	End Sub
-	Private Sub Button13_Click(sender As Object, e As EventArgs)
+	Private Sub Button13_Click(sender As Object, e As EventArgs) Handles Button13.Click
 		LabelMail.Text = ""
 		leggi_https2("https://www.virtualairline.example/gest3/common/aggiorna_mail.asp?matr=" & txtMatr.Text & "&act=del")
 	End Sub
-	Private Sub Button14_Click(sender As Object, e As EventArgs)
+	Private Sub Button14_Click(sender As Object, e As EventArgs) Handles Button14.Click
 		WebBrowser5.Url = New Uri("https://www.virtualairline.example/gest3/acars/acars_mail_local.asp?pwd=" & MAIL_CRIP)
 	End Sub
-	Private Sub Button15_Click(sender As Object, e As EventArgs)
+	Private Sub Button15_Click(sender As Object, e As EventArgs) Handles Button15.Click
 		WebBrowser6.Url = New Uri("https://www.virtualairline.example/gest3/acars/acars_news_local.asp?pwd=" & MAIL_CRIP)
 		' This sets the TimerAss interval to 5 seconds.
 		TimerAss.Interval = 5000
 	End Sub
-	Private Sub LabelInter1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+	Private Sub LabelInter1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LabelInter1.LinkClicked
 		CreateObject("shell.application").open("https://www.virtualairline.example/gest3/lirf/FSAcars_report.asp")
 	End Sub
-	Private Sub LabelInter2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs)
+	Private Sub LabelInter2_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LabelInter2.LinkClicked
 		leggi_https2("https://www.virtualairline.example/gest3/common/controllo_interfaccia.asp?matr=" & txtMatr.Text & "&act=del")
 		TimerAss.Interval = 5000
 	End Sub
-	Private Sub ATTIVATouchAndGoToolStripMenuItem_Click(sender As Object, e As EventArgs)
+	Private Sub ATTIVATouchAndGoToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ATTIVATouchAndGoToolStripMenuItem.Click
 		' Each click toggles touch-and-go mode and keeps the label in step with the flag.
 		If TouchAndGO = False Then
 			TouchAndGO = True

@@ -529,4 +529,20 @@ Module funzioni_file
         Return 0
     End Function
 
+    ' consumo orario misurato nel volo (carburante consumato / ore di blocco) in consumi.txt per il Fuel Planner
+    Public Sub fuel_planner_write()
+        Try
+            Dim minuti As Long = DateDiff("n", Form1.OraLfs, Form1.OraCfs)
+            If minuti <= 0 Then Exit Sub
+            Dim consumo As String = Format(get_Total_fuel_used() / minuti * 60, "0")
+            Dim righe() As String = File.ReadAllLines("consumi.txt")
+            For k = 0 To righe.Length - 1
+                If righe(k).Split(";"c)(0) = Form1.txtAereo.Text Then righe(k) = Form1.txtAereo.Text & ";" & consumo
+            Next
+            File.WriteAllLines("consumi.txt", righe)
+        Catch ex As Exception
+            funzioni_varie.log_errori_sys("ERRORE in scrittura consumi.txt", ex.ToString)
+        End Try
+    End Sub
+
 End Module

@@ -67,5 +67,6 @@ Module Simulator
         Poke(&H3308, BitConverter.GetBytes(CShort(8)))
         Poke(&H830, BitConverter.GetBytes(CShort(1)))
         Poke(&H3D00, Text.Encoding.ASCII.GetBytes("Boeing 737-800" & Chr(0)))
+        Poke(&H3C00, Text.Encoding.ASCII.GetBytes("Aircraft/B738/b738.air" & Chr(0)))
     End Sub
 End Module

@@ -1,0 +1,126 @@
+Public Class Form1Tests
+    <Fact>
+    Sub WithoutKeyTheProgramRefusesAndIsDisabled()
+        NewDataFolder()
+        My.Forms.Form1 = Nothing
+        Dim seen = Answering(DialogResult.OK, Sub() controlla_attivazione(Form1))
+        Assert.Equal({"Chiave di attivazione non valida"}, seen)
+        Assert.False(Form1.Enabled)
+        Assert.False(IO.File.Exists("key.dat"))
+    End Sub
+
+    <Fact>
+    Sub StartLogOfflineRefusesAnIncompletePlanThenStartsDisconnected()
+        Dim f = Avvia()
+        Assert.Equal("Nota: non risulti collegato a internet.", f.LabelNote.Text)
+        Assert.Equal("Simulatore collegato", f.LabelFS.Text)
+        Assert.Equal(1, f.status_fs)
+
+        Piano(f)
+        f.txtRotta.Text = ""
+        Dim seen = Answering(DialogResult.No, Sub() CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty))
+        Assert.Equal({"Tutti i campi devono essere valorizzati correttamente"}, seen)
+        Assert.Equal(0, f.StatusVolo)
+
+        Piano(f)
+        seen = Answering(DialogResult.Yes, Sub() CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty))
+        Ferma(f)
+        Assert.Single(seen)
+        Assert.StartsWith("ATTENZIONE: Non è stato possibile scaricare alcuni dati.", seen(0))
+        Assert.Equal(1, f.StatusVolo)
+        Assert.True(f.VoloInCorso And f.VoloSconnesso)
+        Dim righe = Report_splitta()
+        Assert.Contains(righe, Function(r) r.StartsWith("05-") And r.Contains("Start log - real UTC time:"))
+        Assert.Contains(righe, Function(r) r.StartsWith("20-") And r.Contains("ZFW: 50.00 kg.x1000 (110,000 lbs), start log Fuel: 5000 kg"))
+        Assert.Contains(righe, Function(r) r.StartsWith("10-") And r.Contains("Data Wanting"))
+        Assert.Equal(5000.0, f.TotalFuelStart, 0)
+    End Sub
+
+    <Fact>
+    Sub StopLogNeedsTheParkingBrakeThenClosesTheReport()
+        Dim f = AvviaVolo()
+        Simulator.Flags(True, False)
+        Dim seen = Answering(DialogResult.OK, Sub() CallPrivate(f, "Button2_Click", f.Button2, EventArgs.Empty))
+        Assert.Equal({"Devi essere al gate con i freni di parcheggio inseriti per poter chiudere il volo"}, seen)
+        Assert.Equal(1, f.StatusVolo)
+
+        Simulator.Flags(True, True)
+        Simulator.Fuel(3000)
+        seen = Answering(DialogResult.OK, Sub() CallPrivate(f, "Button2_Click", f.Button2, EventArgs.Empty))
+        Ferma(f)
+        Assert.Empty(seen)
+        Assert.Equal(7, f.StatusVolo)
+        Assert.False(f.VoloInCorso)
+        Assert.Contains("Stop log  - real UTC time:", f.txtReport.Text)
+        Assert.Contains("Carburante: start log 5000 kg, imbarcato 0 kg, stop log 3000 kg, consumato 2000 kg", f.txtReport.Text)
+        Assert.Contains("Punteggio ", f.txtReport.Text)
+        Assert.Contains("Totale € ", f.txtReport.Text)
+        Assert.False(IO.File.Exists("dati_volo.dat"))
+        Assert.True(UBound(Report_splitta) > 9)
+    End Sub
+
+    <Fact>
+    Sub ReportIsSavedSentAndTheFlightCancelled()
+        Dim f = AvviaVolo()
+        CallPrivate(f, "Button3_Click", f.Button3, EventArgs.Empty)
+        Assert.Equal("Non è possibile spedire un report non completo", f.LabelReport.Text)
+        CallPrivate(f, "Button7_Click", f.Button7, EventArgs.Empty)
+        Assert.Equal("Non è possibile salvare un report non completo", f.LabelReport.Text)
+
+        Answering(DialogResult.OK, Sub() CallPrivate(f, "Button2_Click", f.Button2, EventArgs.Empty))
+        CallPrivate(f, "Button7_Click", f.Button7, EventArgs.Empty)
+        Assert.StartsWith("Report salvato in Report/MED071_MED123_", f.LabelReport.Text)
+        Assert.Equal(IO.File.ReadAllText("report.dat"), IO.File.ReadAllText(f.LabelReport.Text.Substring("Report salvato in ".Length)))
+        Dim seen = Answering(DialogResult.OK, Sub() CallPrivate(f, "Button3_Click", f.Button3, EventArgs.Empty))
+        Assert.Empty(seen)
+        Assert.Equal("Attendere - trasmissione in corso...", f.LabelReport.Text)
+
+        f = AvviaVolo()
+        Assert.True(IO.File.Exists("dati_volo.dat") And IO.File.Exists("report.dat"))
+        Answering(DialogResult.Yes, Sub() CallPrivate(f, "Button5_Click", f.Button5, EventArgs.Empty))
+        Assert.False(IO.File.Exists("dati_volo.dat") Or IO.File.Exists("report.dat"))
+        Assert.True(f.chiusura_immediata)
+    End Sub
+
+    <Fact>
+    Sub PanelAndGaugeShowAndSetTheSimulator()
+        Dim f = Avvia()
+        CallPrivate(f, "Button10_Click", f.Button10, EventArgs.Empty)
+        Ferma(Form2)
+        CallPrivate(Form2, "Timer2_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("Tot Fuel     : 5000", Form2.Label8.Text)
+        Assert.Equal("Alt    : 00015", Form2.LabelAlt.Text)
+        Assert.Equal("N 41° 48' 01''", Form2.LabelLat.Text)
+
+        CallPrivate(f, "Button12_Click", f.Button12, EventArgs.Empty)
+        Assert.True(Form3.Visible)
+        CallPrivate(Form3, "ButtonTransp_Click", Form3.ButtonTransp, EventArgs.Empty)
+        Assert.Equal(1, f.Transponder)
+        Assert.Equal("MDA - Transponder Mode: Ta-Ra", Text.Encoding.ASCII.GetString(Peek(&H3380, 29)))
+        CallPrivate(Form3, "ButtonLL_Click", Form3.ButtonLL, EventArgs.Empty)
+        CallPrivate(Form3, "ButtonBeacon_Click", Form3.ButtonBeacon, EventArgs.Empty)
+        Assert.Equal(1, f.LandingLight)
+        Assert.Equal(1, f.Beacon)
+        Assert.Equal(6, BitConverter.ToInt16(Peek(&HD0C, 2), 0))
+        CallPrivate(Form3, "ButtonCHK_Click", Form3.ButtonCHK, EventArgs.Empty)
+        Assert.Equal("Before Start Checklist 0", Form3.txtCHK.Text)
+    End Sub
+
+    <Fact>
+    Sub OptionsAndPlanSurviveARestartUnlessTheClosedPlanIsNotKept()
+        Dim f = Avvia()
+        Piano(f)
+        f.menuAutosave.Checked = True
+        Answering(DialogResult.Yes, Sub() CallPrivate(f, "Form1_FormClosing", f, New FormClosingEventArgs(CloseReason.UserClosing, False)))
+        My.Forms.Form1 = Nothing
+        carica_NorteNor_ini()
+        carica_gui()
+        Assert.True(Form1.menuAutosave.Checked)
+        Assert.Equal("LIML", Form1.txtIcaoArr.Text)
+
+        f = AvviaVolo()
+        Answering(DialogResult.OK, Sub() CallPrivate(f, "Button2_Click", f.Button2, EventArgs.Empty))
+        Answering(DialogResult.Yes, Sub() CallPrivate(f, "Form1_FormClosing", f, New FormClosingEventArgs(CloseReason.UserClosing, False)))
+        Assert.False(IO.File.Exists("gui.dat"))
+    End Sub
+End Class

@@ -1,0 +1,54 @@
+''' <summary>
+''' NorteNor started from a new data folder as Form1_Load starts it behind the licence check, with a
+''' 737 parked at Fiumicino in the simulator and no internet; Form1's timers held still so that only
+''' the test drives the program.
+''' </summary>
+Module Pilota
+    Function Avvia() As Form1
+        NewDataFolder()
+        Simulator.Park()
+        IO.File.WriteAllText("consumi.txt", "320;2500" & vbCrLf & "738;2600" & vbCrLf)
+        IO.File.WriteAllText("aerei.txt", "cod;miglia_orarie;capienza_libbre" & vbCrLf & "738;460;46000" & vbCrLf)
+        IO.Directory.CreateDirectory("Aircraft/B738")
+        IO.File.WriteAllText("Aircraft/B738/aircraft.cfg", "max_gross_weight = 112200 // lbs" & vbCrLf & "empty_weight = 88000" & vbCrLf)
+        My.Forms.Form1 = Nothing
+        My.Forms.Form2 = Nothing
+        My.Forms.Form3 = Nothing
+        Dim f = Form1
+        f.inizializza()
+        Ferma(f)
+        CallPrivate(f, "TimerLinea_Tick", Nothing, EventArgs.Empty)
+        Return f
+    End Function
+
+    ''' <summary>Stops every timer of the form.</summary>
+    Sub Ferma(ByVal f As Form)
+        Dim c = CType(f.GetType().GetField("components", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ComponentModel.IContainer)
+        For Each t In c.Components.OfType(Of Timer)()
+            t.Stop()
+        Next
+    End Sub
+
+    ''' <summary>A complete flight plan Fiumicino - Linate on the parked 737.</summary>
+    Sub Piano(ByVal f As Form1)
+        f.txtMatr.Text = "MED071"
+        f.txtIcaoDep.Text = "LIRF"
+        f.txtIcaoArr.Text = "LIML"
+        f.txtIcaoAlt.Text = "LIMC"
+        f.txtCodVolo.Text = "MED123"
+        f.txtAereo.Text = "738"
+        f.txtNomeAereo.Text = "Boeing 737-800"
+        f.txtFL.Text = "330"
+        f.ComboTipo.Text = "IFR"
+        f.txtRotta.Text = "RAVAL UM729 ELB"
+    End Sub
+
+    ''' <summary>Start Log on a complete plan, going on in the disconnected mode.</summary>
+    Function AvviaVolo() As Form1
+        Dim f = Avvia()
+        Piano(f)
+        Answering(DialogResult.Yes, Sub() CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty))
+        Ferma(f)
+        Return f
+    End Function
+End Module
