@@ -204,7 +204,7 @@ Module funzioni_DravoNor
             query = "https://www.va-portal.example/gest3/common/aggiorna_fuelplanner.asp?matr=CONSUMI&am=" & Form1.txtAereo.Text
             i = leggi_http2(query)
 
-            If i <> "" Then
+            If i <> "" And i <> "Non decodificato" Then
                 z = Replace(i, ".", "") 'toglie il punto x le migliaia
                 leggi_archivio_consumi = z
             Else

@@ -22,6 +22,9 @@ Module Dialogs
         Finally
             t.Stop()
             t.Dispose()
+            ' A licence refusal calls Application.Exit; its quit message is spent here, not by the
+            ' next message box.
+            Application.DoEvents()
         End Try
         Return seen
     End Function

@@ -1,25 +1,9 @@
 Public Class Form3Tests
-    ''' <summary>
-    ''' Writes apt.dat with Form3.Nrec airports, as the program keeps it: Fiumicino, twelve airports
-    ''' within a degree of it (the last with an unknown runway), the rest far away.
-    ''' </summary>
-    Private Sub WriteAptDat()
-        Dim lines As New List(Of String) From {"LIRF#Roma Fiumicino#41,8003#12,2389#12795"}
-        For n = 1 To 12
-            lines.Add("LA" & n.ToString("00") & "#Alternate " & n & "#" & (41.8 + n * 0.05).ToString(Globalization.CultureInfo.InvariantCulture) & "#12.2#" & If(n = 12, 0, 6000 + n))
-        Next
-        Do While lines.Count < Form3.Nrec
-            Dim k = lines.Count
-            lines.Add("X" & k.ToString("00000") & "#Far " & k & "#" & (-60 + (k Mod 100) * 0.3).ToString(Globalization.CultureInfo.InvariantCulture) & "#" & (-170 + (k \ 100) * 0.3).ToString(Globalization.CultureInfo.InvariantCulture) & "#5000")
-        Loop
-        IO.File.WriteAllText("apt.dat", String.Join(vbCrLf, lines) & vbCrLf)
-        apt_cripta()
-    End Sub
-
     ''' <summary>What Form3_Load does behind the licence check, then a search as Button1 runs it.</summary>
     Private Function Search(ByVal icao As String) As Form3
         NewDataFolder()
-        WriteAptDat()
+        AptDat.Write(Form3.Nrec)
+        apt_cripta()
         Dim f = Form3
         opzioniInternazionli1()
         apt_decripta()

@@ -124,3 +124,40 @@ Public Class Form1Tests
         Assert.False(IO.File.Exists("gui.dat"))
     End Sub
 End Class
+
+Public Class FuelPlannerTests
+    <Fact>
+    Sub SendLogWritesTheFlightConsumptionForThePlanner()
+        Dim f = AvviaVolo()
+        Simulator.Fuel(3000)
+        Answering(DialogResult.OK, Sub() CallPrivate(f, "Button2_Click", f.Button2, EventArgs.Empty))
+        f.OraLfs = f.OraCfs.AddMinutes(-80)
+        Answering(DialogResult.OK, Sub() CallPrivate(f, "Button3_Click", f.Button3, EventArgs.Empty))
+        Assert.Equal({"320;2500", "738;1500"}, IO.File.ReadAllLines("consumi.txt"))
+    End Sub
+
+    <Fact>
+    Sub FuelPlannerStartsThePlannerWithTheFlightsAircraftAndAirports()
+        Dim f = Avvia()
+        Piano(f)
+        Dim planner = IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../003_WindowsApplication1/src/bin/Debug/net48/MEDfuelplanner.exe")
+        IO.File.Copy(planner, "MEDfuelplanner.exe")
+        CallPrivate(f, "Button9_Click", f.Button9, EventArgs.Empty)
+        Dim cmd As String = ""
+        For n = 1 To 50
+            For Each d In IO.Directory.GetDirectories("/proc")
+                Try
+                    Dim c = IO.File.ReadAllText(d & "/cmdline").Replace(Chr(0), " ")
+                    If c.Contains("MEDfuelplanner.exe") And IO.Path.GetFileName(d) <> Process.GetCurrentProcess().Id.ToString() Then
+                        cmd = c
+                        Process.GetProcessById(CInt(IO.Path.GetFileName(d))).Kill()
+                    End If
+                Catch
+                End Try
+            Next
+            If cmd <> "" Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
+        Assert.EndsWith("MEDfuelplanner.exe 738 LIRF LIML ", cmd)
+    End Sub
+End Class
