@@ -42,13 +42,14 @@ Module funzioni_volo
         Return Form1.MultaDanniCarrello / 10
     End Function
 
-    ' avvio volo: timer di volo, carburante iniziale, bonus ancora validi
+    ' avvio volo: timer di volo, carburante e aereo iniziali, bonus ancora validi
     Public Sub operazioni_avvio_volo()
         Form1.TimerVolo0.Stop()
         Form1.TimerVolo1.Start()
         Form1.TimerVolo2.Start()
         Form1.TimerVolo3.Start()
         Form1.TotalFuelStart = Form1.i.getTotalFuel
+        Form1.AircraftFS = Form1.i.getAircraftFS
         Form1.PuntiTransponder = 2
         Form1.PuntiLight = 2
         Form1.PuntiOverspeed = 2
