@@ -21,13 +21,7 @@ Partial Friend Class Form1
         carica_NorteNor_ini()
         carica_gui()
         carica_dati_volo()
-        If VoloInCorso Then
-            ' riprende il volo interrotto
-            TimerVolo0.Stop()
-            TimerVolo1.Start()
-            TimerVolo2.Start()
-            TimerVolo3.Start()
-        End If
+        If VoloInCorso Then avvia_timer_volo()    ' riprende il volo interrotto
         carica_flag_voci_hostess()
         test_status_FS(i)
         Me.Text = get_intestazione()

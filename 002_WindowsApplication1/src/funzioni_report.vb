@@ -76,11 +76,18 @@ Module funzioni_report
         Return Report_leggi().Split(New String() {vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
+    ' copia di report.dat in Report/, con l'estensione data; il nome della copia
+    Private Function Report_copia(ByVal estensione As String) As String
+        If Not Directory.Exists("Report") Then Directory.CreateDirectory("Report")
+        Dim nome As String = "Report/" & Report_identificativo() & Form1.txtCodVolo.Text & "_" & Format(Date.UtcNow, "yyyyMMdd_HHmm") & estensione
+        File.Copy(REPORT, nome, True)
+        Return nome
+    End Function
+
     ' copia del report inviato, "" se e' andata bene
     Public Function Report_salva() As String
         Try
-            If Not Directory.Exists("Report") Then Directory.CreateDirectory("Report")
-            File.Copy(REPORT, "Report/" & Report_identificativo() & Form1.txtCodVolo.Text & "_" & Format(Date.UtcNow, "yyyyMMdd_HHmm") & ".dat", True)
+            Report_copia(".dat")
             Return ""
         Catch ex As Exception
             log_errori_sys("ERRORE in Report_salva", ex.ToString)
@@ -90,10 +97,7 @@ Module funzioni_report
 
     Public Function Report_salva_txt() As String
         Try
-            If Not Directory.Exists("Report") Then Directory.CreateDirectory("Report")
-            Dim nome As String = "Report/" & Report_identificativo() & Form1.txtCodVolo.Text & "_" & Format(Date.UtcNow, "yyyyMMdd_HHmm") & ".txt"
-            File.Copy(REPORT, nome, True)
-            Return "Report salvato in " & nome
+            Return "Report salvato in " & Report_copia(".txt")
         Catch ex As Exception
             log_errori_sys("ERRORE in Report_salva_txt", ex.ToString)
             Return "Errore nel salvataggio del report"

@@ -85,8 +85,7 @@ Module funzioni_varie
     End Function
 
     Public Function date_diff(ByVal da As Date, ByVal a As Date) As String
-        Dim minuti As Long = DateDiff("n", da, a)
-        Return Format(minuti \ 60, "00") & ":" & Format(minuti Mod 60, "00")
+        Return crea_ore_da_num(DateDiff("n", da, a) / 60)
     End Function
 
     Public Function crea_ore_da_num(ByVal ore As Double) As String

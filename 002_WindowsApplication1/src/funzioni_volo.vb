@@ -42,12 +42,17 @@ Module funzioni_volo
         Return Form1.MultaDanniCarrello / 10
     End Function
 
-    ' avvio volo: timer di volo, carburante e aereo iniziali, bonus ancora validi
-    Public Sub operazioni_avvio_volo()
+    ' timer del volo in corso al posto di quello senza volo
+    Public Sub avvia_timer_volo()
         Form1.TimerVolo0.Stop()
         Form1.TimerVolo1.Start()
         Form1.TimerVolo2.Start()
         Form1.TimerVolo3.Start()
+    End Sub
+
+    ' avvio volo: timer di volo, carburante e aereo iniziali, bonus ancora validi
+    Public Sub operazioni_avvio_volo()
+        avvia_timer_volo()
         Form1.TotalFuelStart = Form1.i.getTotalFuel
         Form1.AircraftFS = Form1.i.getAircraftFS
         Form1.PuntiTransponder = 2
