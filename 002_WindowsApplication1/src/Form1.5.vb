@@ -5,6 +5,7 @@ Partial Friend Class Form1
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         controlla_attivazione(Me)
+        If Not Me.Enabled Then Exit Sub    ' chiave rifiutata: il programma si chiude
         inizializza()
     End Sub
 
@@ -23,6 +24,7 @@ Partial Friend Class Form1
         carica_dati_volo()
         If VoloInCorso Then avvia_timer_volo()    ' riprende il volo interrotto
         carica_flag_voci_hostess()
+        LabelTouchAndGo.Visible = TouchAndGO
         test_status_FS(i)
         Me.Text = get_intestazione()
     End Sub

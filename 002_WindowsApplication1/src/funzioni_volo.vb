@@ -42,8 +42,10 @@ Module funzioni_volo
         Return Form1.MultaDanniCarrello / 10
     End Function
 
-    ' timer del volo in corso al posto di quello senza volo
+    ' timer del volo in corso al posto di quello senza volo; ora si puo' chiudere il volo, non avviarne un altro
     Public Sub avvia_timer_volo()
+        Form1.Button1.Enabled = False
+        Form1.Button2.Enabled = True
         Form1.TimerVolo0.Stop()
         Form1.TimerVolo1.Start()
         Form1.TimerVolo2.Start()

@@ -34,6 +34,20 @@ Module Dialogs
         Return target.GetType().GetMethod(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance).Invoke(target, args)
     End Function
 
+    ''' <summary>
+    ''' Clicks a button as a user can, only while it is enabled, answering its message boxes with
+    ''' reply; its handler is the button's name with _Click, as the designers name them.
+    ''' </summary>
+    Function Clicca(ByVal b As Button, Optional ByVal reply As DialogResult = DialogResult.OK) As List(Of String)
+        Assert.True(b.Enabled, b.Text & " is disabled")
+        Return Answering(reply, Sub() CallPrivate(b.FindForm(), b.Name & "_Click", b, EventArgs.Empty))
+    End Function
+
+    ''' <summary>A control's own Visible (Mono's field): a form never shown hides every control.</summary>
+    Function Visibile(ByVal c As Control) As Boolean
+        Return CBool(GetType(Control).GetField("is_visible", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(c))
+    End Function
+
     ''' <summary>A new empty working folder, as a data folder the program starts from.</summary>
     Function NewDataFolder() As String
         Dim dir = IO.Path.Combine(IO.Path.GetTempPath(), "data" & Guid.NewGuid().ToString("N"))

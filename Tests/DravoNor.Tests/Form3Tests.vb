@@ -10,7 +10,7 @@ Public Class Form3Tests
         leggi_apt()
         apt_cripta()
         f.txtIcaoArr.Text = icao
-        CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty)
+        Clicca(f.Button1)
         Return f
     End Function
 
@@ -55,7 +55,7 @@ Public Class Form3Tests
         Assert.Equal(Color.Gray, colors(1))
 
         f.txtIcaoArr.Text = "ZZZZ"
-        CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty)
+        Clicca(f.Button1)
         Assert.Equal("ICAO not present in DB", f.txtOutput.Text)
     End Sub
 

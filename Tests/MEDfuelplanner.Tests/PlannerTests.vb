@@ -41,7 +41,7 @@ Public Class PlannerTests
         f.MigliaH.Text = "470"
         f.FuelMaxLib.Value = 47000
         f.txtConsumo.Text = "2700"
-        CallPrivate(f, "ButtonSalva_Click", f.ButtonSalva, EventArgs.Empty)
+        Clicca(f.ButtonSalva)
         Assert.Equal({"cod;miglia_orarie;capienza_libbre", "320;450;42000", "738;470;47000"}, IO.File.ReadAllLines("aerei.txt"))
         Assert.Equal({"320;2500", "738;2700"}, IO.File.ReadAllLines("consumi.txt"))
     End Sub
@@ -58,7 +58,7 @@ Public Class PlannerTests
     <Fact>
     Sub AirlineConsumptionOfflineKeepsTheDefault()
         Dim f = Avvia("738", "LIRF", "LIML")
-        CallPrivate(f, "ButtonConsumi_Click", f.ButtonConsumi, EventArgs.Empty)
+        Clicca(f.ButtonConsumi)
         Assert.Equal("1", f.txtConsumo.Text)
         Assert.Equal("Nota: Il collegamento con l'interfaccia Volaria non sembra disponibile", f.txtErr.Text)
     End Sub

@@ -10,7 +10,7 @@ Public Class FlightTests
         Piano(f)
         f.latP = 41.8003 : f.lonP = 12.2389
         f.latA = 45.445 : f.lonA = 9.2767
-        Answering(DialogResult.Yes, Sub() CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty))
+        Clicca(f.Button1, DialogResult.Yes)
         Ferma(f)
         Poke(&HAEC, BitConverter.GetBytes(CShort(2)))
         Poke(&H918, BitConverter.GetBytes(2204.62))
@@ -59,7 +59,7 @@ Public Class FlightTests
         Simulator.Speeds(0, 0, 0)
         Tick("TimerVolo1")
         Assert.Equal(6, f.StatusVolo)
-        Answering(DialogResult.OK, Sub() CallPrivate(f, "Button2_Click", f.Button2, EventArgs.Empty))
+        Clicca(f.Button2)
         Assert.Equal(7, f.StatusVolo)
     End Sub
 

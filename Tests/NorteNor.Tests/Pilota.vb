@@ -47,7 +47,7 @@ Module Pilota
     Function AvviaVolo() As Form1
         Dim f = Avvia()
         Piano(f)
-        Answering(DialogResult.Yes, Sub() CallPrivate(f, "Button1_Click", f.Button1, EventArgs.Empty))
+        Clicca(f.Button1, DialogResult.Yes)
         Ferma(f)
         Return f
     End Function
