@@ -64,9 +64,11 @@ Module funzioni_varie
         End Try
     End Sub
 
+    ' collegati quando il sito della compagnia risponde
     Public Function is_online() As Boolean
         Try
-            Return System.Net.Dns.GetHostAddresses("www.virtualairline.example").Length > 0
+            System.Net.WebRequest.Create("https://www.virtualairline.example/").GetResponse().Close()
+            Return True
         Catch ex As Exception
             Return False
         End Try

@@ -1,10 +1,11 @@
 Public Class PlannerTests
     ''' <summary>
     ''' The planner as NorteNor starts it, behind the licence check, on apt.dat, aerei.txt and
-    ''' consumi.txt written by the test.
+    ''' consumi.txt written by the test; the airline's interface answers nothing.
     ''' </summary>
     Private Function Avvia(ParamArray args() As String) As Form1
         NewDataFolder()
+        Interfaccia.Clear()
         AptDat.Write(Form1.Nrec)
         apt_cripta()
         IO.File.WriteAllText("aerei.txt", "cod;miglia_orarie;capienza_libbre" & vbCrLf & "320;450;42000" & vbCrLf & "738;460;46000" & vbCrLf)
@@ -61,5 +62,14 @@ Public Class PlannerTests
         Clicca(f.ButtonConsumi)
         Assert.Equal("1", f.txtConsumo.Text)
         Assert.Equal("Nota: Il collegamento con l'interfaccia Volaria non sembra disponibile", f.txtErr.Text)
+    End Sub
+
+    <Fact>
+    Sub AirlineConsumptionIsReadWithoutItsThousandsPoint()
+        Dim f = Avvia("738", "LIRF", "LIML")
+        Interfaccia.Answer("aggiorna_fuelplanner.asp?matr=CONSUMI&am=738", "2.650")
+        Clicca(f.ButtonConsumi)
+        Assert.Equal("2650", f.txtConsumo.Text)
+        Assert.Contains("Carburante: 1462 kg", f.txtOutput.Text)
     End Sub
 End Class

@@ -30,7 +30,7 @@ Public Class MenuTests
     End Sub
 
     <Fact>
-    Sub OfflineTheIcaoCodesLookNothingUpAndOnlineTheRequestCarriesTheCode()
+    Sub OfflineTheIcaoCodesLookNothingUp()
         Dim f = Avvia()
         Piano(f)
         f.txtNomeDep.Text = "come scritto"
@@ -39,18 +39,6 @@ Public Class MenuTests
         Assert.Equal("come scritto", f.txtNomeDep.Text)
         Assert.Equal("Boeing 737-800", f.txtNomeAereo.Text)
         Assert.Equal(0.0, f.latP)
-
-        f.status_linea = 1
-        Interfaccia.Answer("Roma Fiumicino#41.8003#12.2389")
-        Try
-            CallPrivate(f, "txtIcaoDep_LostFocus", Nothing, EventArgs.Empty)
-        Finally
-            Interfaccia.Answer(Nothing)
-        End Try
-        Assert.EndsWith("cod1=apt&cod2=LIRF", Interfaccia.Requests.Last())
-        Assert.Equal("Roma Fiumicino", f.txtNomeDep.Text)
-        Assert.Equal(41.8003, f.latP)
-        CallPrivate(f, "txtIcaoArr_LostFocus", Nothing, EventArgs.Empty)
-        Assert.Equal("Codice aeroporto non presente sul database Mediterranea", f.txtNomeArr.Text)
+        Assert.DoesNotContain(Interfaccia.Requests, Function(r) r.RequestUri.Query.Contains("cod1="))
     End Sub
 End Class

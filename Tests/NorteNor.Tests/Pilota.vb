@@ -1,11 +1,12 @@
 ''' <summary>
 ''' NorteNor started from a new data folder as Form1_Load starts it behind the licence check, with a
-''' 737 parked at Fiumicino in the simulator and no internet; Form1's timers held still so that only
-''' the test drives the program.
+''' 737 parked at Fiumicino in the simulator and no internet (the airline's interface answers
+''' nothing); Form1's timers held still so that only the test drives the program.
 ''' </summary>
 Module Pilota
     Function Avvia() As Form1
         NewDataFolder()
+        Interfaccia.Clear()
         Simulator.Park()
         IO.File.WriteAllText("consumi.txt", "320;2500" & vbCrLf & "738;2600" & vbCrLf)
         IO.File.WriteAllText("aerei.txt", "cod;miglia_orarie;capienza_libbre" & vbCrLf & "738;460;46000" & vbCrLf)
