@@ -24,6 +24,7 @@ Partial Friend Class Form1
         carica_dati_volo()
         If VoloInCorso Then avvia_timer_volo()    ' riprende il volo interrotto
         carica_flag_voci_hostess()
+        TimerAutosave.Start()    ' il tick salva solo a volo in corso, simulatore collegato e opzione attiva
         LabelTouchAndGo.Visible = TouchAndGO
         test_status_FS(i)
         Me.Text = get_intestazione()

@@ -129,6 +129,27 @@ Public Class Form1Tests
         Answering(DialogResult.Yes, Sub() CallPrivate(f, "Form1_FormClosing", f, New FormClosingEventArgs(CloseReason.UserClosing, False)))
         Assert.False(IO.File.Exists("gui.dat"))
     End Sub
+
+    <Fact>
+    Sub AutosaveRunsFromTheStartAndSavesTheFlightOnlyWhenChecked()
+        Avvia()
+        My.Forms.Form1 = Nothing
+        Dim f = Form1
+        f.inizializza()
+        Assert.True(f.TimerAutosave.Enabled)
+        Assert.Equal(180000, f.TimerAutosave.Interval)
+        Ferma(f)
+        CallPrivate(f, "TimerLinea_Tick", Nothing, EventArgs.Empty)
+        Piano(f)
+        Clicca(f.Button1, DialogResult.Yes)
+        Ferma(f)
+        CallPrivate(f, "TimerAutosave_Tick", f.TimerAutosave, EventArgs.Empty)
+        Assert.Equal(New Byte(131) {}, Peek(&H3F00, 132))
+        f.menuAutosave.Checked = True
+        CallPrivate(f, "TimerAutosave_Tick", f.TimerAutosave, EventArgs.Empty)
+        Assert.Equal(1, BitConverter.ToInt32(Peek(&H3F00, 4), 0))
+        Assert.StartsWith("Autosave-NorteNor.flt ", Text.Encoding.ASCII.GetString(Peek(&H3F04, 128)))
+    End Sub
 End Class
 
 Public Class FuelPlannerTests
