@@ -39,7 +39,7 @@ Module Crypto
                 decStream.FlushFinalBlock()
                 Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
             Catch
-                Return ""
+                Throw
             End Try
 
         End Function

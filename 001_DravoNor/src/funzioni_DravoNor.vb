@@ -92,15 +92,15 @@ Module funzioni_DravoNor
             Dim sep(0) As Char
 
             sep(0) = "#"
-            Dim strRead As New System.IO.StreamReader("apt.dat")
-            For i = 0 To Form3.Nrec - 1
-                strRd = strRead.ReadLine()
-                pippo = strRd.Split(sep)
-                pippo(2) = Replace(pippo(2), ",", ".")
-                pippo(3) = Replace(pippo(3), ",", ".")
-                Form3.AptTab1(i) = New AptTab(pippo(0), pippo(1), pippo(2), pippo(3), pippo(4))
-            Next
-            strRead.Close()
+            Using strRead As New System.IO.StreamReader("apt.dat")
+                For i = 0 To Form3.Nrec - 1
+                    strRd = strRead.ReadLine()
+                    pippo = strRd.Split(sep)
+                    pippo(2) = Replace(pippo(2), ",", ".")
+                    pippo(3) = Replace(pippo(3), ",", ".")
+                    Form3.AptTab1(i) = New AptTab(pippo(0), pippo(1), pippo(2), pippo(3), pippo(4))
+                Next
+            End Using
         Catch ex As Exception
             Form3.txtErr.Text = ex.ToString()
 
@@ -124,9 +124,9 @@ Module funzioni_DravoNor
     Sub apt_decripta()
         Dim Plain As String = ""
         Try
-            Dim acpRead As New System.IO.StreamReader("apt.dat")
-            Plain = Crypto.decripta(acpRead.ReadToEnd())
-            acpRead.Close()
+            Using acpRead As New System.IO.StreamReader("apt.dat")
+                Plain = Crypto.decripta(acpRead.ReadToEnd())
+            End Using
 
             Dim aptWrite As New System.IO.StreamWriter("apt.dat")
             aptWrite.Write(Plain)

@@ -45,6 +45,20 @@ Public Class Form3Tests
     End Sub
 
     <Fact>
+    Sub AnUnencryptedDatabaseIsReadAndEncryptedNotWiped()
+        NewDataFolder()
+        AptDat.Write(Form3.Nrec)
+        Dim plain = IO.File.ReadAllText("apt.dat")
+        Dim f = Form3
+        apt_decripta()
+        leggi_apt()
+        apt_cripta()
+        apt_decripta()
+        Assert.Equal(plain, IO.File.ReadAllText("apt.dat"))
+        Assert.Equal("LIRF", f.AptTab1(0).cod)
+    End Sub
+
+    <Fact>
     Sub UnknownRunwayIsGrayAndUnknownIcaoIsReported()
         Dim f = Search("LIRF")
         Dim colors As New List(Of Color)
