@@ -69,7 +69,7 @@ Module Crypto
                 Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
 
             Catch
-                Return ""
+                Throw
             End Try
         End Function
 

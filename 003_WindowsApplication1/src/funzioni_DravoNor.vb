@@ -231,18 +231,19 @@ Module funzioni_DravoNor
             Dim Separatore() As Char = {"#"}
 
             reader = New System.IO.StreamReader("apt.dat")
+            Using reader
 
-            For i = 0 To Form1.Nrec - 1
+                For i = 0 To Form1.Nrec - 1
 
-                riga = reader.ReadLine
-                array = riga.Split(Separatore)
-                array(2) = Replace(array(2), ",", ".")
-                array(3) = Replace(array(3), ",", ".")
-                Form1.AptTab1(i) = New AptTab(array(0), array(1), array(2), array(3), array(4))
+                    riga = reader.ReadLine
+                    array = riga.Split(Separatore)
+                    array(2) = Replace(array(2), ",", ".")
+                    array(3) = Replace(array(3), ",", ".")
+                    Form1.AptTab1(i) = New AptTab(array(0), array(1), array(2), array(3), array(4))
 
-            Next
+                Next
 
-            reader.Close()
+            End Using
 
         Catch ex As Exception
             Form1.txtErr.Text = ex.ToString
@@ -273,7 +274,8 @@ Module funzioni_DravoNor
 
             a = lonP - lonA
             a = Math.Abs(a)
-            z = Math.Acos(Math.Sin(latP) * Math.Sin(latA) + Math.Cos(latP) * (Math.Cos(latA) * Math.Cos(a)))
+            ' Min evita l'arrotondamento sopra 1 tra due punti coincidenti
+            z = Math.Acos(Math.Min(1, Math.Sin(latP) * Math.Sin(latA) + Math.Cos(latP) * (Math.Cos(latA) * Math.Cos(a))))
             Dist1 = z * 6371 * 1000 / 1852
         Catch ex As Exception
             Form1.txtErr.Text = ex.ToString
@@ -331,6 +333,7 @@ Module funzioni_DravoNor
             myWebResponse = myWebRequest.GetResponse
             myReader = New System.IO.StreamReader(myWebResponse.GetResponseStream)
             Html_Text = myReader.ReadToEnd()
+            myReader.Close()
 
 
             leggi_http2 = Html_Text
@@ -375,8 +378,9 @@ Module funzioni_DravoNor
         Try
 
             reader = New System.IO.StreamReader("apt.dat")
-            lines = Crypto.decripta(reader.ReadToEnd)
-            reader.Close()
+            Using reader
+                lines = Crypto.decripta(reader.ReadToEnd)
+            End Using
 
             writer = New System.IO.StreamWriter("apt.dat")
 

@@ -37,6 +37,19 @@ Public Class PlannerTests
     End Sub
 
     <Fact>
+    Sub AnUnencryptedDatabaseIsReadAndEncryptedNotWiped()
+        Avvia()
+        apt_decripta()
+        Dim plain = IO.File.ReadAllText("apt.dat")
+        My.Forms.Form1 = Nothing
+        Form1.inizializza({"738", "LIRF", "LIML"})
+        Assert.StartsWith("Distanza: 254 nm", Form1.txtOutput.Text)
+        Assert.NotEqual(plain, IO.File.ReadAllText("apt.dat"))
+        apt_decripta()
+        Assert.Equal(plain, IO.File.ReadAllText("apt.dat"))
+    End Sub
+
+    <Fact>
     Sub SavingWritesTheEditedAircraftAndConsumption()
         Dim f = Avvia("738", "LIRF", "LIML")
         f.MigliaH.Text = "470"
