@@ -38,7 +38,10 @@ Partial Friend Class Form1
             Form3.LabelPaxpan.Text = "Pax: " & Format(get_pax(), "0") & "/" & MaxPax
 
             ' Load checks only apply to economic passenger flights. Cargo and "RAD" are
-            ' exempt.
+            ' exempt. Each attempt starts without the load fine, so an attempt that a later
+            ' check refuses leaves none behind.
+            MultaPax = 0
+            PuntiMulta = 0
             If is_gestione_economica() = True And chkCargo.CheckState = CheckState.Unchecked And txtAereo.Text <> "RAD" Then
 
                 Form3.LabelPaxpan.ForeColor = Color.Yellow
@@ -48,8 +51,6 @@ Partial Friend Class Form1
                     LabelPaxWarning.Text = "Nessun Passeggero a bordo!!"
                     LabelPaxWarning.Visible = True
                     MultaPax = 300
-                    ' PuntiMulta is added to, not set. Every call that gets this far adds 5
-                    ' again, even when a later check exits before the log starts.
                     PuntiMulta = PuntiMulta + 5
                     LabelPax.ForeColor = Color.Red
                     Form3.LabelPaxpan.ForeColor = Color.Red
@@ -196,6 +197,7 @@ Partial Friend Class Form1
                     Form2.Close()
                     Me.Enabled = False
                     Application.Exit()
+                    Exit Sub
 
                 End If
             Else

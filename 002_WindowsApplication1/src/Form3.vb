@@ -32,14 +32,14 @@ Public Class Form3
                 checklist.label_chk()
             End If
 
-            ' This warns but does not untick the box, so the checklist stays selected.
+            ' Unchecking the box in the two checks below fires CheckedChanged again, and that pass
+            ' runs the unchecked branch above, which stops the three timers and resets the phases.
             If CHK_checkbox.Checked And Form1.CHK_fase <> 0 And Form1.StatusVolo < 3 Then
                 checklist.label_chk()
                 MsgBox("Checklist non attivabile in questa situazione")
+                CHK_checkbox.Checked = False
             End If
 
-            ' Unchecking the box here fires CheckedChanged again, and that pass runs the unchecked
-            ' branch above, which stops the three timers and resets the phases.
             If CHK_checkbox.Checked And Not funzioni_economiche.is_gestione_economica Then
                 MsgBox("La checklist è prevista solo per i voli con gestione economica.")
                 CHK_checkbox.Checked = False
@@ -93,6 +93,7 @@ Public Class Form3
             ' flag.
             funzioni_file.salva_dati_volo()
         Catch ex As Exception
+            funzioni_varie.log_errori_fs("ERRORE in ButtonLL_Click", ex.ToString)
         End Try
     End Sub
 
@@ -107,6 +108,7 @@ Public Class Form3
             End If
             funzioni_file.salva_dati_volo()
         Catch ex As Exception
+            funzioni_varie.log_errori_fs("ERRORE in ButtonBeacon_Click", ex.ToString)
         End Try
     End Sub
 

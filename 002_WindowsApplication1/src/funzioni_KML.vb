@@ -44,8 +44,8 @@ Module funzioni_KML
                 Dim sw = New StreamWriter(tmp1, True)
                 ' A fix is skipped only when latitude and longitude are both zero.
                 If XbOnC <> 0 Or YbOnC <> 0 Then
-                    ' KML coordinate order is longitude, latitude, altitude.
-                    sw.WriteLine(YbOnC & "," & XbOnC & "," & AltbOnC)
+                    ' KML coordinate order is longitude, latitude, altitude, with decimal points.
+                    sw.WriteLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", YbOnC, XbOnC, AltbOnC))
                 End If
                 sw.Close()
             End If
@@ -56,7 +56,7 @@ Module funzioni_KML
                     sw.WriteLine("time: " & i.getOrarioFsUTC & " real: " & Format$(DateTime.Now.Hour, "00") & ":" & Format$(DateTime.Now.Minute, "00"))
                     sw.WriteLine("hdg: " & Format$(i.GetHdg, "000") & " alt: " & Format(i.getAlt, 0) & " gs: " & Format(i.getGS, 0) & " ias: " & Format(i.getIAS, 0))
                     sw.WriteLine(punto_mid())
-                    sw.WriteLine(YbOnC & "," & XbOnC & "," & AltbOnC)
+                    sw.WriteLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", YbOnC, XbOnC, AltbOnC))
                     sw.WriteLine(punto_end())
                 End If
                 sw.Close()
@@ -81,7 +81,7 @@ Module funzioni_KML
                 fl = 2000
             Else
                 Try
-                    fl = Form1.ComboTipo.Text * 16
+                    fl = Form1.txtFL.Text * 16
                 Catch ex As Exception
                     fl = 4000
                 End Try
@@ -108,7 +108,7 @@ Module funzioni_KML
 
             ' The link is wrapped in '#' because KML_http returns the text between the first two
             ' '#', so nothing written before it may contain '#'.
-            sw.Write("#https://www.va-tracker.example/acars/tracker.asp?matr=" & Form1.txtMatr.Text & "&icaodep=" & Form1.txtIcaoDep.Text & "&icaoarr=" & Form1.txtIcaoArr.Text & "&lon=" & latC & "&lat=" & lonC & "&fl=" & fl & "&dist=" & flDirect & "#")
+            sw.Write("#https://www.va-tracker.example/acars/tracker.asp?matr=" & Form1.txtMatr.Text & "&icaodep=" & Form1.txtIcaoDep.Text & "&icaoarr=" & Form1.txtIcaoArr.Text & "&lon=" & lonC.ToString(Globalization.CultureInfo.InvariantCulture) & "&lat=" & latC.ToString(Globalization.CultureInfo.InvariantCulture) & "&fl=" & fl & "&dist=" & flDirect.ToString(Globalization.CultureInfo.InvariantCulture) & "#")
             sw.Close()
         Catch ex As Exception
             log_errori_sys("ERRORE in funzione (KML_chiudi)", ex.ToString)

@@ -14,7 +14,7 @@ Module funzioni_economiche
     Function is_gestione_economica() As Boolean
         ' C2J never gets economic handling, whatever its engine type.
         If Form1.txtAereo.Text = "C2J" Then Return False
-        Return Form1.i.getEngineType = "JET" Or Form1.i.getEngineType = "TURBOPROP" And Not Form1.VoloSconnesso And Form1.ECONOMIC
+        Return (Form1.i.getEngineType = "JET" Or Form1.i.getEngineType = "TURBOPROP") And Not Form1.VoloSconnesso And Form1.ECONOMIC
     End Function
 
     Function is_turboprop() As Boolean
@@ -49,6 +49,7 @@ Module funzioni_economiche
             End If
 
             If totale_pax_calcolati > Form1.MaxPax Then
+                totale_pax_calcolati = Form1.MaxPax
             End If
 
             ' DHT on an FS number above 12 gets five more passengers.

@@ -84,10 +84,11 @@ Module funzioni_file
     End Sub
 
     Public Sub carica_dati_volo()
+        Dim sw As StreamReader = Nothing
         Try
             If File.Exists("dati_volo.dat") Then
                 decripta_dati_volo()
-                Dim sw As New StreamReader("dati_volo.dat")
+                sw = New StreamReader("dati_volo.dat")
                 Form1.VoloInCorso = CBool(sw.ReadLine())
                 Form1.StatusVolo = CShort(sw.ReadLine())
                 Form1.VoloSconnesso = CBool(sw.ReadLine())
@@ -150,6 +151,9 @@ Module funzioni_file
                 cripta_dati_volo()
             End If
         Catch ex As Exception
+            funzioni_varie.log_errori_sys("ERRORE in lettura dati_volo.dat", ex.ToString)
+            If sw IsNot Nothing Then sw.Close()
+            cripta_dati_volo()
         End Try
     End Sub
 
@@ -177,10 +181,13 @@ Module funzioni_file
     Public Sub decripta_dati_volo()
         Dim strFile As String = ""
         Try
-            Dim sr As New StreamReader("dati_volo.dat")
-            strFile = Crypto.decripta(sr.ReadToEnd)
-            sr.Close()
+            Using sr As New StreamReader("dati_volo.dat")
+                strFile = Crypto.decripta(sr.ReadToEnd)
+            End Using
         Catch ex As Exception
+            ' non decifrabile: il file resta com'e'
+            funzioni_varie.log_errori_sys("ERRORE in decriptatura dati_volo.dat", ex.ToString)
+            Exit Sub
         End Try
         Try
             Dim sw As New System.IO.StreamWriter("dati_volo.dat")
@@ -373,6 +380,7 @@ Module funzioni_file
                 End If
                 file_temp.WriteLine(line)
             End While
+            If okStampato = False Then file_temp.WriteLine(cod & ";80")
             file.Close()
             file_temp.Close()
         Catch ex As Exception
@@ -403,6 +411,7 @@ Module funzioni_file
                 End If
                 file_temp.WriteLine(line)
             End While
+            If okStampato = False Then file_temp.WriteLine(cod & ";80;0")
             file.Close()
             file_temp.Close()
         Catch ex As Exception

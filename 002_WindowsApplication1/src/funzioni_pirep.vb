@@ -56,7 +56,7 @@ Module funzioni_pirep
             Dim objReader As New System.IO.StreamReader(nFile.ToString())
             ' Now loop through each Line in the file
             Do While objReader.EndOfStream = False
-                aGiri(i) = (objReader.ReadLine())
+                aGiri(i) = Uri.EscapeDataString(objReader.ReadLine())
                 i += 1
             Loop
             objReader.Close()

@@ -70,7 +70,7 @@ Module funzioni_volo
         Try
             If Form1.status_linea <> 1 Or Form1.VoloSconnesso Then Exit Sub
             Dim risposta As String = leggi_https2("https://www.virtualairline.example/gest3/acars/radar_entry.asp?matr=" & Form1.txtMatr.Text & "&fase=" & fase _
-                & "&lat=" & i.getLat & "&lon=" & i.getLon & "&alt=" & CInt(i.getAlt) & "&hdg=" & CInt(i.GetHdg) & "&gs=" & CInt(i.getGS) _
+                & "&lat=" & i.getLat.ToString(Globalization.CultureInfo.InvariantCulture) & "&lon=" & i.getLon.ToString(Globalization.CultureInfo.InvariantCulture) & "&alt=" & CInt(i.getAlt) & "&hdg=" & CInt(i.GetHdg) & "&gs=" & CInt(i.getGS) _
                 & "&dep=" & Form1.txtIcaoDep.Text & "&arr=" & Form1.txtIcaoArr.Text & "&volo=" & Form1.txtCodVolo.Text)
             Form1.LabelRadar.Text = "Radar: " & risposta
         Catch ex As Exception

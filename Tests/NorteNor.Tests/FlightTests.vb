@@ -1,17 +1,17 @@
 ''' <summary>
 ''' Flights driven through the simulator file and Form1's flight timers, each tick called as the
-''' timer raises it.
+''' timer raises it; started online, so with the economic handling, unless a test starts one in
+''' the disconnected mode.
 ''' </summary>
 Public Class FlightTests
-    Private ReadOnly f As Form1
+    Private f As Form1
 
     Sub New()
-        f = Avvia()
-        Piano(f)
-        f.latP = 41.8003 : f.lonP = 12.2389
-        f.latA = 45.445 : f.lonA = 9.2767
-        Clicca(f.Button1, DialogResult.Yes)
-        Ferma(f)
+        Parti(AvviaVoloInLinea())
+    End Sub
+
+    Private Sub Parti(ByVal volo As Form1)
+        f = volo
         Poke(&HAEC, BitConverter.GetBytes(CShort(2)))
         Poke(&H918, BitConverter.GetBytes(2204.62))
         Poke(&H9B0, BitConverter.GetBytes(2204.62))
@@ -78,12 +78,19 @@ Public Class FlightTests
         Assert.Contains("Punteggio 26 - touchdown 10, condotta 16, multe 0", report)
     End Sub
 
+    ''' <summary>Flown on an Italian system, whose numbers have a decimal comma.</summary>
     <Fact>
     Sub RoughFlightIsFinedForSpeedAndLandingAndItsTrackIsKept()
-        Vola(320, -900)
-        Assert.Equal(5, f.StatusVolo)
-        Assert.NotEqual(DateTime.MinValue, f.OraAfs)
-        ParcheggiaEChiudi()
+        Dim cultura = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("it-IT")
+        Try
+            Vola(320, -900)
+            Assert.Equal(5, f.StatusVolo)
+            Assert.NotEqual(DateTime.MinValue, f.OraAfs)
+            ParcheggiaEChiudi()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultura
+        End Try
         Dim report = f.txtReport.Text
         Assert.Contains("Multa di € 500 eccesso di velocità: 320 ktn a 8000 piedi", report)
         Assert.Contains("Rilevati danni al carrello per atterraggio duro €", report)
@@ -95,6 +102,26 @@ Public Class FlightTests
         Assert.Contains("12.2389,41.8003,", kml)
         Assert.Contains("10.8,43.5,", kml)
         Assert.Contains("9.2767,45.445,", kml)
+        Assert.Matches("&lon=10\.75\d*&lat=43\.62\d*&fl=5280&dist=\d+(\.\d+)?$", KML_http())
+        Assert.Contains(Interfaccia.Requests, Function(r) System.Text.RegularExpressions.Regex.IsMatch(r.RequestUri.Query, "fase=11&lat=45\.44\d*&lon=9\.27\d*&"))
+    End Sub
+
+    <Fact>
+    Sub DisconnectedFlightIsNotFined()
+        Parti(AvviaVolo())
+        Vola(320, -900)
+        ParcheggiaEChiudi()
+        Assert.DoesNotContain("Multa", f.txtReport.Text)
+        Assert.DoesNotContain("Rilevati danni", f.txtReport.Text)
+    End Sub
+
+    <Fact>
+    Sub OverloadedFlightEarnsOnlyTheSeatsItHas()
+        Poke(&H3BFC, BitConverter.GetBytes(CInt(125000 * 256)))
+        Vola(250, -80)
+        ParcheggiaEChiudi()
+        Assert.Contains("- pax 110", f.txtReport.Text)
+        Assert.Contains("Biglietti € 8800 (80 a pax)", f.txtReport.Text)
     End Sub
 
     <Fact>

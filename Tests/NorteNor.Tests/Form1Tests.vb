@@ -43,6 +43,19 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Sub DecliningTheDisconnectedModeClosesWithoutStartingTheLog()
+        Dim f = Avvia()
+        Piano(f)
+        Dim seen = Clicca(f.Button1, DialogResult.No)
+        Assert.Equal(2, seen.Count)
+        Assert.StartsWith("MDA verrà chiuso", seen(1))
+        Assert.False(f.Enabled)
+        Assert.Equal(0, f.StatusVolo)
+        Assert.False(f.VoloInCorso)
+        Assert.False(IO.File.Exists("report.dat"))
+    End Sub
+
+    <Fact>
     Sub StopLogNeedsTheParkingBrakeThenClosesTheReport()
         Dim f = AvviaVolo()
         Simulator.Flags(True, False)

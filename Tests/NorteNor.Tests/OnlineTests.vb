@@ -3,19 +3,6 @@
 ''' then the site itself, which is how the program knows it is online.
 ''' </summary>
 Public Class OnlineTests
-    Private Function AvviaInLinea(ParamArray risposte() As String) As Form1
-        Dim f = Avvia()
-        Piano(f)
-        For n = 0 To risposte.Length - 1 Step 2
-            Interfaccia.Answer(risposte(n), risposte(n + 1))
-        Next
-        Interfaccia.Answer("https://www.virtualairline.example/", "")
-        CallPrivate(f, "TimerLinea_Tick", Nothing, EventArgs.Empty)
-        Assert.Equal("Rilevata connessione a internet!", f.LabelNote.Text)
-        Assert.Equal(1, f.status_linea)
-        Return f
-    End Function
-
     Private Shared Sub Esce(ByVal f As Form, ByVal campo As String)
         CallPrivate(f, campo & "_LostFocus", Nothing, EventArgs.Empty)
     End Sub
@@ -85,6 +72,22 @@ Public Class OnlineTests
         Esce(Form3, "txtIcaoInt")
         Assert.Equal("Milano Linate", Form3.txtNomeInt.Text)
         Assert.True(checklist.intermedio_Attivo)
+    End Sub
+
+    <Fact>
+    Sub ALowLoadIsFinedOnceHoweverOftenTheStartIsRefused()
+        Dim f = PianoInLinea()
+        Poke(&H3BFC, BitConverter.GetBytes(CInt(92000 * 256)))
+        Simulator.Flags(True, False)
+        Assert.Equal({"Devi essere al gate con i freni di parcheggio inseriti per poter avviare il volo"}, Clicca(f.Button1))
+        Assert.True(Visibile(f.LabelPaxWarning))
+        Simulator.Flags(True, True)
+        Assert.Empty(Clicca(f.Button1))
+        Ferma(f)
+        Clicca(f.Button2)
+        Dim righe = Report_splitta()
+        Assert.Contains(righe, Function(r) r.EndsWith(", multe 300"))
+        Assert.EndsWith(", multe 1", righe.Last())
     End Sub
 
     <Fact>

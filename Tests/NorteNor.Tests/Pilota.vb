@@ -52,4 +52,37 @@ Module Pilota
         Ferma(f)
         Return f
     End Function
+
+    ''' <summary>
+    ''' Started with the airline's interface answering (stubs/Interfaccia): the pages given, then the
+    ''' site itself, which is how the program knows it is online; the plan filled in.
+    ''' </summary>
+    Function AvviaInLinea(ParamArray risposte() As String) As Form1
+        Dim f = Avvia()
+        Piano(f)
+        For n = 0 To risposte.Length - 1 Step 2
+            Interfaccia.Answer(risposte(n), risposte(n + 1))
+        Next
+        Interfaccia.Answer("https://www.virtualairline.example/", "")
+        CallPrivate(f, "TimerLinea_Tick", Nothing, EventArgs.Empty)
+        Assert.Equal("Rilevata connessione a internet!", f.LabelNote.Text)
+        Assert.Equal(1, f.status_linea)
+        Return f
+    End Function
+
+    ''' <summary>Online with the plan's coordinates and flight code known, ready for Start Log.</summary>
+    Function PianoInLinea() As Form1
+        Dim f = AvviaInLinea("cod1=codvolo", "MED123")
+        f.latP = 41.8003 : f.lonP = 12.2389
+        f.latA = 45.445 : f.lonA = 9.2767
+        Return f
+    End Function
+
+    ''' <summary>Start Log online: the flight has the economic handling.</summary>
+    Function AvviaVoloInLinea() As Form1
+        Dim f = PianoInLinea()
+        Assert.Empty(Clicca(f.Button1))
+        Ferma(f)
+        Return f
+    End Function
 End Module

@@ -36,4 +36,56 @@ Public Class RulesTests
         Assert.Equal(7, f.StatusVolo)
         Assert.Contains("Stop log  - real UTC time:", f.txtReport.Text)
     End Sub
+
+    Private Shared Function Riavvia() As Form1
+        My.Forms.Form1 = Nothing
+        Form1.inizializza()
+        Ferma(Form1)
+        Return Form1
+    End Function
+
+    Private Shared Function InChiaro() As Boolean
+        Return IO.File.ReadAllText("dati_volo.dat").StartsWith("True")
+    End Function
+
+    ''' <summary>
+    ''' A flight file left unencrypted (the program stopped before encrypting it) resumes; one whose
+    ''' load fails is encrypted again, whole.
+    ''' </summary>
+    <Fact>
+    Sub ASavedFlightIsNeverWipedNorLeftUnencrypted()
+        Dim f = AvviaVolo()
+        f.touchDownRate = -120
+        salva_dati_volo()
+        decripta_dati_volo()
+        Assert.True(InChiaro())
+        f = Riavvia()
+        Assert.Equal(1, f.StatusVolo)
+        Assert.Equal(-120.0, f.touchDownRate)
+        Assert.False(InChiaro())
+
+        decripta_dati_volo()
+        Dim righe = IO.File.ReadAllLines("dati_volo.dat")
+        righe(3) = "non una data"
+        IO.File.WriteAllLines("dati_volo.dat", righe)
+        cripta_dati_volo()
+        Riavvia()
+        Assert.False(InChiaro())
+        decripta_dati_volo()
+        Assert.Equal(righe, IO.File.ReadAllLines("dati_volo.dat"))
+    End Sub
+
+    <Fact>
+    Sub TheChecklistCannotBeTickedOnAFlightResumedInTheMiddleOfOne()
+        Dim f = AvviaVoloInLinea()
+        f.CHK_mainfase = 2
+        f.CHK_fase = 3
+        salva_dati_volo()
+        f = Riavvia()
+        Clicca(f.Button12)
+        Assert.True(Form3.CHK_checkbox.Enabled)
+        Dim seen = Answering(DialogResult.OK, Sub() Form3.CHK_checkbox.Checked = True)
+        Assert.Equal({"Checklist non attivabile in questa situazione"}, seen)
+        Assert.False(Form3.CHK_checkbox.Checked)
+    End Sub
 End Class
