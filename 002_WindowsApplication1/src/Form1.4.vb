@@ -1,5 +1,5 @@
 Option Explicit On
-Imports NorteNorLIB.LIB
+Imports NorteNorLIB
 Imports System.Runtime.InteropServices
 Imports System.Net.NetworkInformation
 Imports System.Media

@@ -9,7 +9,7 @@ Imports System.Threading.WaitHandle
 Imports NorteNorLIB
 Imports Microsoft.VisualBasic.FileIO
 Imports Crypto
-Imports FsuipcClient
+Imports FSUIPC
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Friend Class Form1
     Inherits System.Windows.Forms.Form
