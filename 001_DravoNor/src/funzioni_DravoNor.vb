@@ -88,17 +88,17 @@ Module funzioni_DravoNor
     Sub leggi_apt()
         Try
             Dim strRd As String
-            Dim pippo() As String
+            Dim campi() As String
             Dim sep(0) As Char
 
             sep(0) = "#"
             Using strRead As New System.IO.StreamReader("apt.dat")
                 For i = 0 To Form3.Nrec - 1
                     strRd = strRead.ReadLine()
-                    pippo = strRd.Split(sep)
-                    pippo(2) = Replace(pippo(2), ",", ".")
-                    pippo(3) = Replace(pippo(3), ",", ".")
-                    Form3.AptTab1(i) = New AptTab(pippo(0), pippo(1), pippo(2), pippo(3), pippo(4))
+                    campi = strRd.Split(sep)
+                    campi(2) = Replace(campi(2), ",", ".")
+                    campi(3) = Replace(campi(3), ",", ".")
+                    Form3.AptTab1(i) = New AptTab(campi(0), campi(1), campi(2), campi(3), campi(4))
                 Next
             End Using
         Catch ex As Exception
@@ -124,8 +124,8 @@ Module funzioni_DravoNor
     Sub apt_decripta()
         Dim Plain As String = ""
         Try
-            Using acpRead As New System.IO.StreamReader("apt.dat")
-                Plain = Crypto.decripta(acpRead.ReadToEnd())
+            Using aptRead As New System.IO.StreamReader("apt.dat")
+                Plain = Crypto.decripta(aptRead.ReadToEnd())
             End Using
 
             Dim aptWrite As New System.IO.StreamWriter("apt.dat")

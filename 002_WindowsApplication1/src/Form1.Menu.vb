@@ -46,10 +46,10 @@ Partial Friend Class Form1
     Private Sub cerca_aeroporto(ByVal txtIcao As TextBox, ByVal txtNome As TextBox, ByRef lat As Double, ByRef lon As Double)
         If txtIcao.Text.Length < 3 Or status_linea <> 1 Then Exit Sub
         Try
-            Dim adc As String() = leggi_https2("https://www.airline.example/acars/interface.asp?pwd1=YOUR_PASSWORD&cod1=apt&cod2=" & txtIcao.Text).Split("#"c)
-            txtNome.Text = adc(0)
-            lat = adc(1)
-            lon = adc(2)
+            Dim campi As String() = leggi_https2("https://www.airline.example/acars/interface.asp?pwd1=YOUR_PASSWORD&cod1=apt&cod2=" & txtIcao.Text).Split("#"c)
+            txtNome.Text = campi(0)
+            lat = campi(1)
+            lon = campi(2)
         Catch
             txtNome.Text = "Codice aeroporto non presente sul database Mediterranea"
         End Try

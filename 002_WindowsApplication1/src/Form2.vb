@@ -230,7 +230,7 @@ Public Class Form2
     End Sub
 
     ''' <summary>
-    ''' Restores the form and restarts Timer2, reversing what Form1_Resize does on minimize.
+    ''' Restores the form and restarts Timer2, reversing what Form2_Resize does on minimize.
     ''' </summary>
     Private Sub NotifyIcon1_MouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles NotifyIcon1.MouseDoubleClick
 
@@ -248,7 +248,7 @@ Public Class Form2
     ''' Only with the tray option checked: the form hides and Timer2 stops. Timer1 keeps refreshing
     ''' METARs and finances while hidden.
     ''' </summary>
-    Private Sub Form1_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub Form2_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Resize
 
         Try
             If Me.WindowState = FormWindowState.Minimized Then

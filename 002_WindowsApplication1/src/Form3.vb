@@ -190,12 +190,12 @@ Public Class Form3
             Try
                 ' The reply must hold name#lat#lon. With fewer than three fields the indexing
                 ' throws, and the Catch restores Form1.latA and lonA.
-                Dim adc As String() = res1.Split(New Char() {"#"c})
-                txtNomeInt.Text = adc(0)
+                Dim campi As String() = res1.Split(New Char() {"#"c})
+                txtNomeInt.Text = campi(0)
                 txtNomeInt.BackColor = Color.Green
                 txtIcaoInt.BackColor = Color.Green
-                checklist.latArrivo = adc(1)
-                checklist.lonArrivo = adc(2)
+                checklist.latArrivo = campi(1)
+                checklist.lonArrivo = campi(2)
                 ' The checklist targets the intermediate airport only while this flag is True.
                 checklist.intermedio_Attivo = True
             Catch

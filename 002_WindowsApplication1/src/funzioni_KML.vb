@@ -31,10 +31,10 @@ Module funzioni_KML
     ''' battuta traccia volo su file KML
     ''' </summary>
     Public Sub KML_battuta_traccia(ByVal i As FSinterface)
-        Dim YbOnC As Double = i.getLon
-        Dim XbOnC As Double = i.getLat
+        Dim lon As Double = i.getLon
+        Dim lat As Double = i.getLat
         ' Feet to metres for KML absolute altitude, e.g. 10000 ft gives 3048 m.
-        Dim AltbOnC As Double = i.getAlt * 0.3048
+        Dim alt As Double = i.getAlt * 0.3048
         Try
             ' The track line grows while StatusVolo is 2 to 5; placemarks are added only at status
             ' 3.
@@ -43,20 +43,20 @@ Module funzioni_KML
                 ' disk between calls.
                 Dim sw = New StreamWriter(tmp1, True)
                 ' A fix is skipped only when latitude and longitude are both zero.
-                If XbOnC <> 0 Or YbOnC <> 0 Then
+                If lat <> 0 Or lon <> 0 Then
                     ' KML coordinate order is longitude, latitude, altitude, with decimal points.
-                    sw.WriteLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", YbOnC, XbOnC, AltbOnC))
+                    sw.WriteLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", lon, lat, alt))
                 End If
                 sw.Close()
             End If
             If Form1.StatusVolo = 3 Then
                 Dim sw = New StreamWriter(tmp2, True)
-                If XbOnC <> 0 Or YbOnC <> 0 Then
+                If lat <> 0 Or lon <> 0 Then
                     sw.WriteLine(punto_ini())
                     sw.WriteLine("time: " & i.getOrarioFsUTC & " real: " & Format$(DateTime.Now.Hour, "00") & ":" & Format$(DateTime.Now.Minute, "00"))
                     sw.WriteLine("hdg: " & Format$(i.GetHdg, "000") & " alt: " & Format(i.getAlt, 0) & " gs: " & Format(i.getGS, 0) & " ias: " & Format(i.getIAS, 0))
                     sw.WriteLine(punto_mid())
-                    sw.WriteLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", YbOnC, XbOnC, AltbOnC))
+                    sw.WriteLine(String.Format(Globalization.CultureInfo.InvariantCulture, "{0},{1},{2}", lon, lat, alt))
                     sw.WriteLine(punto_end())
                 End If
                 sw.Close()

@@ -432,12 +432,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"141", "142", "143", "146"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -446,12 +446,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"318", "319"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -460,12 +460,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"320", "321", "32S"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -474,12 +474,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"330", "332", "333"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -488,12 +488,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"340", "346"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -502,12 +502,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"703", "707"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -516,12 +516,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"712", "717"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -530,12 +530,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"721", "722", "727"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -544,12 +544,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"731", "732", "733", "734", "735", "736", "737", "738", "739", "73G", "73H", "73W"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -558,12 +558,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"731", "732", "733", "737"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -572,12 +572,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"734", "735", "737"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -586,12 +586,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"736", "738", "739", "73G", "73H", "73W", "737"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -600,12 +600,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"741", "742", "743", "744", "747"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -614,12 +614,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"752", "753", "757"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -628,12 +628,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"762", "763", "764", "767"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -642,12 +642,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"772", "773", "777"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -656,12 +656,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"AR1", "AR8", "ARJ", "AX1", "AX8"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -670,12 +670,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"AT4", "AT5", "AT7", "ATR"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -684,12 +684,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"BE1", "BEH"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -698,12 +698,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"CR1", "CR2", "CR7", "CR9", "CRJ"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -712,12 +712,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"DH3", "DH4", "DH8"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -726,12 +726,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"ER3", "ER4", "ERJ"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -740,12 +740,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"E70", "E90"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"
@@ -754,12 +754,12 @@ Module funzioni_economiche
             Dim aicodes() As String = {"M80", "M81", "M82", "M83", "M87", "M88"}
             Dim TopCont As Short = UBound(aicodes)
             Dim RCont As Short
-            Dim appked As String
+            Dim codice_volo As String
 
             For RCont = 0 To TopCont Step 1
-                appked = leggi_codice_volo_i(aicodes(RCont), tipo)
-                If appked <> "LIBERO" Then
-                    Return appked
+                codice_volo = leggi_codice_volo_i(aicodes(RCont), tipo)
+                If codice_volo <> "LIBERO" Then
+                    Return codice_volo
                 End If
             Next
             Return "LIBERO"

@@ -19,11 +19,11 @@ Module funzioni_pirep
                 objWriter.WriteLine("V")
             End If
             objWriter.WriteLine(Form1.txtAereo.Text)
-            Dim fuel2start As Double
+            Dim fuel_usato As Double
             ' Fuel used: start plus boarded minus remaining, e.g. 1000 + 200 - 300 = 900; 900 *
             ' 2.2 = 1980, written with no decimals.
-            fuel2start = Form1.TotalFuelStart + Form1.TotalFuelImbarcato - Form1.TotalFuelStop
-            objWriter.WriteLine((fuel2start * 2.2).ToString("f0"))
+            fuel_usato = Form1.TotalFuelStart + Form1.TotalFuelImbarcato - Form1.TotalFuelStop
+            objWriter.WriteLine((fuel_usato * 2.2).ToString("f0"))
             objWriter.WriteLine(Form1.txtCodVolo.Text)
             objWriter.WriteLine(Form1.txtIcaoDep.Text)
             objWriter.WriteLine(Form1.txtIcaoArr.Text)
@@ -50,13 +50,13 @@ Module funzioni_pirep
     Sub pirep_invia()
         ' Holds up to 31 lines. A longer file throws inside the Try, and the URL is built from
         ' what was read before that.
-        Dim aGiri(30) As String
+        Dim righe(30) As String
         Dim i As Integer = 0
         Try
             Dim objReader As New System.IO.StreamReader(nFile.ToString())
             ' Now loop through each Line in the file
             Do While objReader.EndOfStream = False
-                aGiri(i) = Uri.EscapeDataString(objReader.ReadLine())
+                righe(i) = Uri.EscapeDataString(objReader.ReadLine())
                 i += 1
             Loop
             objReader.Close()
@@ -67,31 +67,31 @@ Module funzioni_pirep
         Dim strSend As String = "https://www.virtual-airline.example/gestione/acars/pirep.asp?"
         ' Line n of the file becomes parameter c(n+1). A line the file lacks is Nothing and adds
         ' an empty value.
-        strSend += "c01=" + aGiri(0) & "&"
-        strSend += "c02=" + aGiri(1) & "&"
-        strSend += "c03=" + aGiri(2) & "&"
-        strSend += "c04=" + aGiri(3) & "&"
-        strSend += "c05=" + aGiri(4) & "&"
-        strSend += "c06=" + aGiri(5) & "&"
-        strSend += "c07=" + aGiri(6) & "&"
-        strSend += "c08=" + aGiri(7) & "&"
-        strSend += "c09=" + aGiri(8) & "&"
-        strSend += "c10=" + aGiri(9) & "&"
-        strSend += "c11=" + aGiri(10) & "&"
-        strSend += "c12=" + aGiri(11) & "&"
-        strSend += "c13=" + aGiri(12) & "&"
-        strSend += "c14=" + aGiri(13) & "&"
-        strSend += "c15=" + aGiri(14) & "&"
-        strSend += "c16=" + aGiri(15) & "&"
-        strSend += "c17=" + aGiri(16) & "&"
-        strSend += "c18=" + aGiri(17) & "&"
-        strSend += "c19=" + aGiri(18) & "&"
-        strSend += "c20=" + aGiri(19) & "&"
+        strSend += "c01=" + righe(0) & "&"
+        strSend += "c02=" + righe(1) & "&"
+        strSend += "c03=" + righe(2) & "&"
+        strSend += "c04=" + righe(3) & "&"
+        strSend += "c05=" + righe(4) & "&"
+        strSend += "c06=" + righe(5) & "&"
+        strSend += "c07=" + righe(6) & "&"
+        strSend += "c08=" + righe(7) & "&"
+        strSend += "c09=" + righe(8) & "&"
+        strSend += "c10=" + righe(9) & "&"
+        strSend += "c11=" + righe(10) & "&"
+        strSend += "c12=" + righe(11) & "&"
+        strSend += "c13=" + righe(12) & "&"
+        strSend += "c14=" + righe(13) & "&"
+        strSend += "c15=" + righe(14) & "&"
+        strSend += "c16=" + righe(15) & "&"
+        strSend += "c17=" + righe(16) & "&"
+        strSend += "c18=" + righe(17) & "&"
+        strSend += "c19=" + righe(18) & "&"
+        strSend += "c20=" + righe(19) & "&"
         ' c30 comes last, so no "&" follows.
         strSend = strSend & "c30=" & pirep_get_VID()
         Try
             'apriamo la pagina del pirep online
-            CreateObject("shell.application").open(strSend.ToString) 'apertura con metodo
+            CreateObject("shell.application").open(strSend) 'apertura con metodo
         Catch ex As Exception
             log_errori_sys("ERRORE in scrittura pirep_invia()", ex.ToString)
         End Try
@@ -101,13 +101,13 @@ Module funzioni_pirep
     Sub pirep_richiesta_VID()
         'L'utente non ha inserito il VID in precedenza, questo lo facciamo qui
         Try
-            Dim CarName = InputBox("Inserisci il tuo VID IVAO " & vbCrLf & vbCrLf & "(facendo attenzione a non sbagliare!!!)", "VID IVAO")
+            Dim VID = InputBox("Inserisci il tuo VID IVAO " & vbCrLf & vbCrLf & "(facendo attenzione a non sbagliare!!!)", "VID IVAO")
             ' Six or more characters are needed. Cancel returns an empty string, so it is rejected
             ' too and the form closes.
-            If Len(CarName) > 5 Then
+            If Len(VID) > 5 Then
                 If Directory.Exists("File_IVAO") = False Then Directory.CreateDirectory("File_IVAO")
                 Dim objWriter As New System.IO.StreamWriter("File_IVAO/VID.dat")
-                objWriter.WriteLine(CarName)
+                objWriter.WriteLine(VID)
                 objWriter.Close()
             Else
                 MsgBox("VID non valido")

@@ -197,16 +197,14 @@ Module funzioni_DravoNor
 
     Public Function leggi_archivio_consumi(ByVal cod As String)
         Dim query As String
-        Dim i As String
-        Dim z As String
+        Dim risposta As String
 
         Try
             query = "https://www.va-portal.example/gest3/common/aggiorna_fuelplanner.asp?matr=CONSUMI&am=" & Form1.txtAereo.Text
-            i = leggi_http2(query)
+            risposta = leggi_http2(query)
 
-            If i <> "" And i <> "Non decodificato" Then
-                z = Replace(i, ".", "") 'toglie il punto x le migliaia
-                leggi_archivio_consumi = z
+            If risposta <> "" And risposta <> "Non decodificato" Then
+                leggi_archivio_consumi = Replace(risposta, ".", "") 'toglie il punto x le migliaia
             Else
                 leggi_archivio_consumi = 1
             End If
@@ -262,8 +260,8 @@ Module funzioni_DravoNor
 
     Public Function Dist1(ByVal latP As Double, ByVal lonP As Double, ByVal latA As Double, ByVal lonA As Double)
 
-        Dim a As Double
-        Dim z As Double
+        Dim dLon As Double
+        Dim dDist As Double
 
         Try
 
@@ -272,11 +270,11 @@ Module funzioni_DravoNor
             latA = latA * (Math.PI / 180)
             lonA = lonA * (Math.PI / 180)
 
-            a = lonP - lonA
-            a = Math.Abs(a)
+            dLon = lonP - lonA
+            dLon = Math.Abs(dLon)
             ' Min evita l'arrotondamento sopra 1 tra due punti coincidenti
-            z = Math.Acos(Math.Min(1, Math.Sin(latP) * Math.Sin(latA) + Math.Cos(latP) * (Math.Cos(latA) * Math.Cos(a))))
-            Dist1 = z * 6371 * 1000 / 1852
+            dDist = Math.Acos(Math.Min(1, Math.Sin(latP) * Math.Sin(latA) + Math.Cos(latP) * (Math.Cos(latA) * Math.Cos(dLon))))
+            Dist1 = dDist * 6371 * 1000 / 1852
         Catch ex As Exception
             Form1.txtErr.Text = ex.ToString
             Dist1 = ""
@@ -319,7 +317,6 @@ Module funzioni_DravoNor
         Dim myWebRequest As System.Net.WebRequest
         Dim myWebResponse As System.Net.WebResponse
         Dim myReader As System.IO.StreamReader
-        Dim params As String
         Dim Html_Text As String
 
         Try
@@ -327,9 +324,8 @@ Module funzioni_DravoNor
             System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls12
 
             Html_Text = ""
-            params = strURL
 
-            myWebRequest = System.Net.WebRequest.Create(params)
+            myWebRequest = System.Net.WebRequest.Create(strURL)
             myWebResponse = myWebRequest.GetResponse
             myReader = New System.IO.StreamReader(myWebResponse.GetResponseStream)
             Html_Text = myReader.ReadToEnd()
