@@ -30,18 +30,13 @@ Module Crypto
             Return Convert.ToBase64String(ms.ToArray)
         End Function
         Function decripta(ByVal encryptedtext As String) As String
-            Try
-                Dim c() As Byte
-                c = Convert.FromBase64String(encryptedtext)
-                Dim ms As New MemoryStream
-                Dim decStream As New CryptoStream(ms, TripleDes.CreateDecryptor(), CryptoStreamMode.Write)
-                decStream.Write(c, 0, c.Length)
-                decStream.FlushFinalBlock()
-                Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
-            Catch
-                Throw
-            End Try
-
+            Dim c() As Byte
+            c = Convert.FromBase64String(encryptedtext)
+            Dim ms As New MemoryStream
+            Dim decStream As New CryptoStream(ms, TripleDes.CreateDecryptor(), CryptoStreamMode.Write)
+            decStream.Write(c, 0, c.Length)
+            decStream.FlushFinalBlock()
+            Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
         End Function
         Public NotInheritable Class Vuota
             Public Sub New()

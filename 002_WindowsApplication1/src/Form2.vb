@@ -48,7 +48,6 @@ Public Class Form2
     End Sub
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
-        Dim windSpeed2 As Double
         ' With the simulator not connected the whole tick is skipped and every field keeps its
         ' previous value.
         If Form1.status_fs = 1 Then
@@ -145,8 +144,7 @@ Public Class Form2
                 End If
 
                 LabelFLtime.Text = "Flight Time: " & FLtime
-                windSpeed2 = Form1.i.GetWindSpeed
-                windSpeed = windSpeed2 + 0
+                windSpeed = Form1.i.GetWindSpeed
                 wind = "Wind: " & Form1.i.GetWindDirection.ToString("f0") & " deg at " & windSpeed.ToString("f0")
                 txtWind.Text = wind
                 LabelLat.Text = conv_GD(Form1.i.getLat, "LAT")

@@ -51,26 +51,20 @@ Module Crypto
         End Function
         Public Function decripta(ByVal encryptedtext As String) As String
 
-            Try
+            ' Convert the encrypted text string to a byte array.
+            Dim encryptedBytes() As Byte = Convert.FromBase64String(encryptedtext)
 
-                ' Convert the encrypted text string to a byte array.
-                Dim encryptedBytes() As Byte = Convert.FromBase64String(encryptedtext)
+            ' Create the stream.
+            Dim ms As New System.IO.MemoryStream
+            ' Create the decoder to write to the stream.
+            Dim decStream As New Security.Cryptography.CryptoStream(ms, TripleDes.CreateDecryptor(), Security.Cryptography.CryptoStreamMode.Write)
 
-                ' Create the stream.
-                Dim ms As New System.IO.MemoryStream
-                ' Create the decoder to write to the stream.
-                Dim decStream As New Security.Cryptography.CryptoStream(ms, TripleDes.CreateDecryptor(), Security.Cryptography.CryptoStreamMode.Write)
+            ' Use the crypto stream to write the byte array to the stream.
+            decStream.Write(encryptedBytes, 0, encryptedBytes.Length)
+            decStream.FlushFinalBlock()
 
-                ' Use the crypto stream to write the byte array to the stream.
-                decStream.Write(encryptedBytes, 0, encryptedBytes.Length)
-                decStream.FlushFinalBlock()
-
-                ' Convert the plaintext stream to a string.
-                Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
-
-            Catch
-                Throw
-            End Try
+            ' Convert the plaintext stream to a string.
+            Return System.Text.Encoding.Unicode.GetString(ms.ToArray)
         End Function
 
 
