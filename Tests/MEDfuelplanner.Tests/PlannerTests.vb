@@ -31,7 +31,7 @@ Public Class PlannerTests
         Assert.Equal("", f.txtErr.Text)
         Assert.Equal("460", f.MigliaH.Text)
         Assert.Equal(46000D, f.FuelMaxLib.Value)
-        Assert.Equal(46000 / 2.2046, f.capienza_massima_kg, 3)
+        Assert.Equal(46000 / Form1.CONV_LIBBRE, f.capienza_massima_kg, 3)
         Assert.Equal("2600", f.txtConsumo.Text)
         Assert.Equal("Distanza: 254 nm - Tempo: 00:33" & vbCrLf & "Carburante: 1435 kg (capienza 20865 kg)", f.txtOutput.Text)
     End Sub
